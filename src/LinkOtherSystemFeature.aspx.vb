@@ -48,6 +48,7 @@ Partial Class Preferences_LinkOtherSystemFeature
         If dt.Rows.Count = 0 Then
             trBuzzeBee.Visible = False
             trValueDesign.Visible = False
+            triNetLoga.Visible = False
             cmdSubmit.Visible = False
             Exit Sub
         End If
