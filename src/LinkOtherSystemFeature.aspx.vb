@@ -32,7 +32,7 @@ Partial Class Preferences_LinkOtherSystemFeature
                 End If
 
             Catch ex As Exception
-
+                dvErrorMsg.InnerHtml = ex.ToString
             End Try
         Else
             dvAccessDenied.InnerHtml = "Access Denied"

@@ -65,6 +65,8 @@ Public Class LinkOtherSystemFeatureTests
         Assert.True(Checked(page, "optBuzzeBeeYes") And Not Checked(page, "optBuzzeBeeNo"))
         Assert.True(Checked(page, "optValueDesignNo") And Not Checked(page, "optValueDesignYes"))
         Assert.DoesNotContain("triNetLoga", page)
+        Sql("DROP TABLE LinkToOtherSystem")
+        Assert.Matches("<div id=""dvErrorMsg"">[^<]*LinkToOtherSystem", client.GetStringAsync(Site & "LinkOtherSystemFeature.aspx").Result)
     End Sub
 
     <Fact>
